@@ -33,8 +33,6 @@ Partial Friend Class MainDisplay
     Private MaximApp
     Private cam
 
-    Private Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Int32)
-
     Function Sec(ByRef X As Double) As Double
         Return (1.0 / System.Math.Cos(X))
     End Function
@@ -127,9 +125,9 @@ Partial Friend Class MainDisplay
                 ' Adding origXMin turns the subframe-relative star positions back into full-frame
                 ' pixels before the new box is built.
                 If origXMin + starOriginX(iStar) < xMin Then xMin = origXMin + starOriginX(iStar)
-                If origXMax + starOriginX(iStar) > xMax Then xMax = origXMax + starOriginX(iStar)
+                If origXMin + starOriginX(iStar) > xMax Then xMax = origXMin + starOriginX(iStar)
                 If origYMin + starOriginY(iStar) < yMin Then yMin = origYMin + starOriginY(iStar)
-                If origYMax + starOriginY(iStar) > yMax Then yMax = origYMax + starOriginY(iStar)
+                If origYMin + starOriginY(iStar) > yMax Then yMax = origYMin + starOriginY(iStar)
             Next iStar
 
             'Add borders and check for frame limits
