@@ -434,8 +434,8 @@ Partial Friend Class MainDisplay
                     y2 = starY(2, iStar) - starY(1, iStar)
                     D1 = (x1 ^ 2 + y1 ^ 2) ^ 0.5
                     D2 = (x2 ^ 2 + y2 ^ 2) ^ 0.5
-                    alpha1 = Math.Atan(y1 / x1)
-                    alpha2 = Math.Atan(y2 / x2)
+                    alpha1 = Math.Atan2(y1, x1)
+                    alpha2 = Math.Atan2(y2, x2)
                     delta = alpha2 - alpha1
                     longitudeMove(iStar) = D1 - D2 * Math.Cos(delta)
                     transverseMove(iStar) = D2 * Math.Sin(delta)

@@ -50,6 +50,21 @@ Public Class RuleTests
         Assert.Equal("33.3%", main.LabelBadReadings.Text)
     End Sub
 
+    ''' <summary>
+    ''' Star 2 stands below star 1 and moves as in Sky, so the x difference changes sign between
+    ''' the two samples; the motion along and across the pair is still 1 pixel RMS each.
+    ''' </summary>
+    <Fact>
+    Public Sub AVerticalPairSplitsItsMotionAsALevelPairDoes()
+        Dim main As MainDisplay = StartProgram(Sky.Take(6).Concat({"100 50 20 101 101 20", "100 50 20 99 99 20"}).ToArray())
+        SelectStars(main, 100, 50, 100, 100)
+        Monitor(main, FirstReadingDone(main))
+
+        Dim summary As String() = SummaryRows()(0)
+        Assert.Equal(1, Val(summary(6)), 4)
+        Assert.Equal(1, Val(summary(7)), 4)
+    End Sub
+
     <Fact>
     Public Sub TheSubframeFollowsTheStarsAfterAReading()
         Dim main As MainDisplay = StartProgram(Sky)
