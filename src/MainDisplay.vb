@@ -501,6 +501,7 @@ Partial Friend Class MainDisplay
     Private Sub MainDisplay_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Try
             fSetup = New Setup()
+            LoadConfig()
             MaximApp = CreateObject("MaxIm.Application")
             cam = CreateObject("MaxIm.CCDCamera")
 
@@ -512,7 +513,6 @@ Partial Friend Class MainDisplay
             ' Keeps the camera link open while the tool runs.
             cam.DisableAutoShutdown = True
             starsSelected = False
-            LoadConfig()
             FWHMCursor = 0
             Do
                 r0History(FWHMCursor) = 0

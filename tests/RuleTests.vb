@@ -3,11 +3,26 @@
 ''' </summary>
 Public Class RuleTests
 
+    ''' <summary>
+    ''' Even so the settings are loaded, and Setup, which saves them as it closes, keeps them.
+    ''' </summary>
     <Fact>
     Public Sub StartWithoutSkyFileFailsToStartTheCamera()
-        StartProgram()
+        Dim saved = Global.SeeingMonitor.My.MySettings.Default
+        Dim kept As Single = saved.wavelength
+        wavelength = 0
+        Dim main As MainDisplay = StartProgram()
+        Later(Function()
+                  Dim dialog = CType(OpenForm("Setup"), Setup)
+                  If dialog Is Nothing Then Return False
+                  dialog.CommandCancel.PerformClick()
+                  Return True
+              End Function)
+        main.CommandSetup.PerformClick()
 
         Assert.Equal({"Failed to start camera."}, Messages)
+        saved.Reload()
+        Assert.Equal(kept, saved.wavelength)
     End Sub
 
     <Fact>
