@@ -485,6 +485,7 @@ Partial Friend Class MainDisplay
             FileClose(logfile)
 
         Catch ex As Exception
+            FileClose(logfile)
             MessageBox.Show(ex.Message)
             MessageBox.Show("Stack Trace: " & vbCrLf & ex.StackTrace)
             Throw ex
@@ -615,6 +616,7 @@ Partial Friend Class MainDisplay
             Next
 
             'Put axes on picture and draw history of seeing FWHM
+            If PictureFWHM.Image IsNot Nothing Then PictureFWHM.Image.Dispose()
             PictureFWHM.Image = New Bitmap(PictureFWHM.ClientSize.Width, PictureFWHM.ClientSize.Height)
             g = Graphics.FromImage(PictureFWHM.Image)
             solidPen = New Pen(Color.Black)
@@ -657,10 +659,14 @@ Partial Friend Class MainDisplay
                 iFWHM += 1
                 If iFWHM > 200 Then iFWHM = iFWHM - 200
             Next X2
+            g.Dispose()
+            solidPen.Dispose()
+            redPen.Dispose()
+            fill.Dispose()
 
             'Display the current seeing values
-            LabelSeeingFWHM.Text = Round(FWHMHistory(FWHMCursor - 1), 2) & " arcsecs"
-            LabelSeeingR0.Text = Round(r0History(FWHMCursor - 1) * 100, 0) & " cm"
+            LabelSeeingFWHM.Text = Round(FWHMHistory(If(FWHMCursor = 1, 200, FWHMCursor - 1)), 2) & " arcsecs"
+            LabelSeeingR0.Text = Round(r0History(If(FWHMCursor = 1, 200, FWHMCursor - 1)) * 100, 0) & " cm"
             LabelLongDev.Text = Round(longRMS, 2)
             LabelTransDev.Text = Round(transRMS, 2)
             ' This shows failures as a share of all exposures. For example, 5 failures and 20 good
