@@ -253,7 +253,7 @@ Partial Friend Class MainDisplay
         Dim theStar
         Dim theDoc As MaxIm.Document
         Dim iStar As Int16
-        Dim XY(2) As Single
+        Dim pixelCount(2) As Single
         Dim alpha1 As Double
         Dim alpha2 As Double
         Dim delta As Double
@@ -366,14 +366,14 @@ Partial Friend Class MainDisplay
 
                     For iStar = 1 To 2
                         theStar = theDoc.CalcInformation(starOriginX(iStar), starOriginY(iStar))
-                        XY(iStar) = theStar(12) ' Number of pixels that have counts above background
+                        pixelCount(iStar) = theStar(12) ' Number of pixels that have counts above background
                         starX(iStar, starCursor) = theStar(6)
                         starY(iStar, starCursor) = theStar(7)
                     Next iStar
 
                     ' Each star must have at least 10 pixels above background in this frame, or
                     ' the sample is treated as a failed detection.
-                    If (XY(1) < 10) Or (XY(2) < 10) Then
+                    If (pixelCount(1) < 10) Or (pixelCount(2) < 10) Then
                         badReadings = badReadings + 1
                         ' Stepping the loop counter back makes the For loop refill the same slot,
                         ' so each reading ends with samplesPerReading detected pairs. Failed
