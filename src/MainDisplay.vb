@@ -269,7 +269,7 @@ Partial Friend Class MainDisplay
         Dim x2 As Single
         Dim y1 As Single
         Dim y2 As Single
-        Dim value As Single
+        Dim separation As Single
         Dim angle As Double
         Dim longAngle As Double
         Dim transAngle As Double
@@ -297,8 +297,8 @@ Partial Friend Class MainDisplay
             Write(logfile, "r0")
             WriteLine(logfile, "FWHM")
             rings(0) = 100
-            value = (((starOriginX(2) - starOriginX(1)) ^ 2 + (starOriginY(2) - starOriginY(1)) ^ 2) ^ 0.5)
-            If rings(0) > (value / 2) Then rings(0) = value / 2
+            separation = (((starOriginX(2) - starOriginX(1)) ^ 2 + (starOriginY(2) - starOriginY(1)) ^ 2) ^ 0.5)
+            If rings(0) > (separation / 2) Then rings(0) = separation / 2
             rings(1) = rings(0) / 10
             rings(2) = rings(0) / 5
 
