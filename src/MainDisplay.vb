@@ -273,8 +273,8 @@ Partial Friend Class MainDisplay
         Dim angle As Double
         Dim longAngle As Double
         Dim transAngle As Double
-        Dim A As Double
-        Dim B As Double
+        Dim transR0 As Double
+        Dim longR0 As Double
         Try
             cam.StartX = xMin
             cam.NumX = xMax - xMin
@@ -455,9 +455,9 @@ Partial Friend Class MainDisplay
                 angle = Math.Atan((pixelSize / 1000000) / (focalLength / 1000))
                 longAngle = longRMS * angle
                 transAngle = transRMS * angle
-                B = ((longAngle ^ 2 / (sigmaL * airmass ^ (1 / 2) * (wavelength / 1000000) ^ 2)) ^ -0.6)
-                A = ((transAngle ^ 2 / (sigmaT * airmass ^ (1 / 2) * (wavelength / 1000000) ^ 2)) ^ -0.6)
-                r0 = (A + B) / 2
+                longR0 = ((longAngle ^ 2 / (sigmaL * airmass ^ (1 / 2) * (wavelength / 1000000) ^ 2)) ^ -0.6)
+                transR0 = ((transAngle ^ 2 / (sigmaT * airmass ^ (1 / 2) * (wavelength / 1000000) ^ 2)) ^ -0.6)
+                r0 = (transR0 + longR0) / 2
                 ' FWHM = 0.98 * lambda / r0. For example, lambda = 0.55e-6 m and r0 = 0.1 m give
                 ' 5.39e-6 rad, which is about 1.11 arcsec.
                 angleSize = 0.98 * (wavelength / 1000000) / r0 'Seeing FWHM in radians
